@@ -72,13 +72,13 @@ Public Class XtraForm1
     Public Shared Function ServerConnect() As Boolean
         'Connect To Server via TCP
         Try
-            server = CType(Activator.GetObject(GetType(IMyRemoteObject), "tcp://203.0.113.10:4046/MyRemoteObject.soap"), IMyRemoteObject)
+            server = CType(Activator.GetObject(GetType(IMyRemoteObject), My.Settings.ServerAddress1), IMyRemoteObject)
             ' A reply other than 3 that does not throw skips the second server and ends in False
             ' at the bottom.
             If server.___c(7) = 3 Then Return True
         Catch ex As Exception
             Try
-                server = CType(Activator.GetObject(GetType(IMyRemoteObject), "tcp://203.0.113.11:4046/MyRemoteObject.soap"), IMyRemoteObject)
+                server = CType(Activator.GetObject(GetType(IMyRemoteObject), My.Settings.ServerAddress2), IMyRemoteObject)
                 If server.___c(7) = 3 Then Return True
             Catch
                 Return False

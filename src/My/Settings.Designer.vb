@@ -43,6 +43,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("tcp://203.0.113.10:4046/MyRemoteObject.soap")>  _
+        Public ReadOnly Property ServerAddress1() As String
+            Get
+                Return CType(Me("ServerAddress1"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("tcp://203.0.113.11:4046/MyRemoteObject.soap")>  _
+        Public ReadOnly Property ServerAddress2() As String
+            Get
+                Return CType(Me("ServerAddress2"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
