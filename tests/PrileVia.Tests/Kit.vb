@@ -18,6 +18,11 @@ Module Kit
     Private answered As Form
 
     Sub New()
+        ' Mono reads application settings from the runner's config file, not from the tests' copy of
+        ' src/App.config: both licence servers are pointed at the stand-in here as App.config does.
+        For Each setting In {"ServerAddress1", "ServerAddress2"}
+            Global.PrileVia.My.MySettings.Default(setting) = "tcp://127.0.0.1:4046/MyRemoteObject.soap"
+        Next
         Try
             ChannelServices.RegisterChannel(New TcpServerChannel(New Hashtable From {{"name", "stand-in"}, {"port", 4046}, {"bindTo", "127.0.0.1"}}, Nothing), False)
             RemotingConfiguration.RegisterWellKnownServiceType(GetType(HunterLibrary.MyRemoteObject), "MyRemoteObject.soap", WellKnownObjectMode.SingleCall)
@@ -103,12 +108,16 @@ Module Kit
         Dim modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f IsNot answered)
         If modal Is Nothing Then Return
         answered = modal
+        ' Under Mono a dialog's finalizer lays out its owner, which may be gone by then.
+        GC.SuppressFinalize(modal)
         If answers.Count = 0 Then
             Seen.Add("unanswered: " & modal.Text)
             modal.Close()
         Else
             Seen.Add(modal.Text)
-            answers.Dequeue()(modal)
+            ' Answered after the tick: a modal window that the answer opens needs the timer.
+            Dim answer = answers.Dequeue()
+            modal.BeginInvoke(Sub() answer(modal))
         End If
     End Sub
 
