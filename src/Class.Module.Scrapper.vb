@@ -6,6 +6,8 @@ Module ModuleScrapper
       Dim testedProxies As String = ""
       Dim testedProxiesCounter = 0
       Dim testedProxiesCounterTotal = 0
+      ' The main form's memo, taken on its own thread: a worker that names XtraForm1 gets a new form.
+      Dim harvestMemo As Object
 
       Sub SaveSettings()
             FileSave(XtraForm1.ButtonEditKeywordsFile.Text, XtraForm1.MemoEditKeywords.Text)
@@ -218,6 +220,7 @@ Module ModuleScrapper
             XtraForm1.SimpleButtonProxiesStop.Enabled = True
             XtraForm1.abortThreads = False
             XtraForm1.MemoEditProxies.Text = ""
+            harvestMemo = XtraForm1.MemoEditProxies
             System.Threading.ThreadPool.SetMaxThreads(200, 200)
             System.Threading.ThreadPool.SetMinThreads(200, 200)
             Dim collection As String() = {
@@ -252,10 +255,10 @@ Module ModuleScrapper
             Dim sb As New StringBuilder
             Dim matches As MatchCollection = reg.Matches(txt)
             For Each match As Match In matches
-                  sb.AppendLine(match.Value)
+                  sb.Append(match.Value & vbCrLf)
             Next
             testedProxies &= sb.ToString
-            objectSafeText(XtraForm1.MemoEditProxies, testedProxies)
+            objectSafeText(harvestMemo, testedProxies)
             Dim sizeBefore As Integer = XtraForm1.statusBarText.ToString.Length
             Dim message = "Harvesting Proxies"
             For i As Integer = 18 To sizeBefore
@@ -299,7 +302,7 @@ Module ModuleScrapper
 
             Dim sbProxies As New StringBuilder
             For Each ip In (From A In XtraForm1.myProxies Select A).Distinct
-                  sbProxies.AppendLine(ip)
+                  sbProxies.Append(ip & vbCrLf)
             Next
             XtraForm1.MemoEditProxies.Text = sbProxies.ToString
             XtraForm1.statusBarText = "Ready"

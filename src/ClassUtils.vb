@@ -225,13 +225,14 @@ Public Class ClassUtils
     Public Shared Sub WaitForThreadPool()
         Dim wt As Integer = 0, at As Integer = 0, cwt As Integer = 0
         While Not (XtraForm1.abortThreads)
+            ' The work items just queued get time to start before the pool is first found idle.
+            Thread.Sleep(100)
+            Application.DoEvents()
             ThreadPool.GetMaxThreads(wt, at)
             ThreadPool.GetAvailableThreads(cwt, at)
             If cwt = wt Then
                 Exit While
             End If
-            Thread.Sleep(100)
-            Application.DoEvents()
         End While
         XtraForm1.statusBarText = "Ready"
     End Sub

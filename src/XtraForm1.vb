@@ -278,7 +278,7 @@ Public Class XtraForm1
         'Saving Results
         Dim builder As New System.Text.StringBuilder
         For rw_i = 0 To ListViewResults.Items.Count - 1
-            builder.AppendLine(SafeListViewItemRead(ListViewResults.Items(rw_i), 0))
+            builder.Append(SafeListViewItemRead(ListViewResults.Items(rw_i), 0) & vbCrLf)
         Next
         If Not IO.Directory.Exists(Application.StartupPath & "\saved_results") Then
             IO.Directory.CreateDirectory(Application.StartupPath & "\saved_results")
@@ -771,7 +771,7 @@ Public Class XtraForm1
                 Dim pr As String = i.SubItems(1).Text
                 ' Any non-numeric PR, such as empty, "Retry n" or "NA", is written as NA. The
                 ' loaders read this url|pr format back.
-                builder.AppendLine(i.SubItems(0).Text & "|" & If(IsNumeric(pr), pr, "NA"))
+                builder.Append(i.SubItems(0).Text & "|" & If(IsNumeric(pr), pr, "NA") & vbCrLf)
             Next
             FileSave(save.FileName, builder.ToString)
         End If
@@ -785,7 +785,7 @@ Public Class XtraForm1
         If save.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim builder As New System.Text.StringBuilder
             For Each i As ListViewItem In ListViewResults.Items
-                builder.AppendLine(i.SubItems(0).Text)
+                builder.Append(i.SubItems(0).Text & vbCrLf)
             Next
             FileSave(save.FileName, builder.ToString)
         End If
@@ -903,7 +903,7 @@ Public Class XtraForm1
         Dim builder As New System.Text.StringBuilder
         For Each i As ListViewItem In ListViewResults.Items
             Dim pr As String = i.SubItems(1).Text
-            builder.AppendLine(i.SubItems(0).Text & "|" & If(IsNumeric(pr), pr, "NA"))
+            builder.Append(i.SubItems(0).Text & "|" & If(IsNumeric(pr), pr, "NA") & vbCrLf)
         Next
         Clipboard.SetDataObject(builder.ToString, True)
     End Sub
@@ -912,7 +912,7 @@ Public Class XtraForm1
         Dim builder As New System.Text.StringBuilder
         For Each i As ListViewItem In ListViewResults.Items
             Dim pr As String = i.SubItems(1).Text
-            builder.AppendLine(i.SubItems(0).Text)
+            builder.Append(i.SubItems(0).Text & vbCrLf)
         Next
         Clipboard.SetDataObject(builder.ToString, True)
     End Sub
@@ -1035,7 +1035,7 @@ Public Class XtraForm1
         ' writes rows 40 to 54 and sets position to 55. If fewer rows exist than the position,
         ' nothing is written and the position drops to the row count.
         For rw_i = TimerBackupPosition To range
-            builder.AppendLine(SafeListViewItemRead(ListViewResults.Items(rw_i), 0))
+            builder.Append(SafeListViewItemRead(ListViewResults.Items(rw_i), 0) & vbCrLf)
         Next
         TimerBackupPosition = range + 1
 

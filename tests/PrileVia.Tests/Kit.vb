@@ -99,9 +99,11 @@ Module Kit
                         End Sub)
     End Sub
 
-    ''' <summary>Types the names into a file dialog's file name box.</summary>
+    ''' <summary>Types the names of files in the working folder into a file dialog's file name box.</summary>
     Function FileNames(ByVal ParamArray names() As String) As Action(Of Form)
-        Return Sub(dialog) dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = String.Join(" ", names.Select(Function(n) """" & Path.Combine(Folder, n) & """"))
+        Dim paths = names.Select(Function(n) Path.Combine(Folder, n))
+        If names.Length > 1 Then paths = paths.Select(Function(p) """" & p & """")
+        Return Sub(dialog) dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = String.Join(" ", paths)
     End Function
 
     Private Sub AnswerModal(ByVal sender As Object, ByVal e As EventArgs)
@@ -129,9 +131,19 @@ Module Kit
         Return items.First(Function(i) i.Text = caption)
     End Function
 
-    ''' <summary>Clicks the drop-down button, as a user does, and then the item of that caption in its menu.</summary>
+    ''' <summary>Shows the tab that holds the button, as a user does, and clicks it.</summary>
+    Sub Click(ByVal button As ButtonBase)
+        Dim page = button.Parent
+        While Not TypeOf page Is TabPage
+            page = page.Parent
+        End While
+        CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
+        CType(button, IButtonControl).PerformClick()
+    End Sub
+
+    ''' <summary>Clicks the drop-down button and then the item of that caption in its menu.</summary>
     Sub ClickDropDown(ByVal button As DevExpress.XtraEditors.DropDownButton, ByVal caption As String)
-        button.PerformClick()
+        Click(button)
         Dim item = button.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = caption)
         button.ContextMenuStrip.Close()
         item.PerformClick()
