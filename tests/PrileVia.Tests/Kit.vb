@@ -134,12 +134,23 @@ Module Kit
     ''' <summary>Shows the tab that holds the button, as a user does, and clicks it.</summary>
     Sub Click(ByVal button As ButtonBase)
         Dim page = button.Parent
-        While Not TypeOf page Is TabPage
+        While page IsNot Nothing AndAlso Not TypeOf page Is TabPage
             page = page.Parent
         End While
-        CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
+        If page IsNot Nothing Then CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
         CType(button, IButtonControl).PerformClick()
     End Sub
+
+    ''' <summary>Clicks the header of the list's column, as a user does.</summary>
+    Sub ClickColumn(ByVal list As ListView, ByVal column As Integer)
+        If TypeOf list.Parent Is TabPage Then CType(list.Parent.Parent, TabControl).SelectedTab = CType(list.Parent, TabPage)
+        GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New ColumnClickEventArgs(column)})
+    End Sub
+
+    ''' <summary>The text of every row, its cells joined by "|".</summary>
+    Function Rows(ByVal list As ListView) As IEnumerable(Of String)
+        Return list.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))).ToList()
+    End Function
 
     ''' <summary>Clicks the drop-down button and then the item of that caption in its menu.</summary>
     Sub ClickDropDown(ByVal button As DevExpress.XtraEditors.DropDownButton, ByVal caption As String)
