@@ -983,8 +983,9 @@ Public Class XtraForm1
             ListViewResults.BeginUpdate()
             ListViewResults.Items.Clear()
             Dim items As New List(Of System.Windows.Forms.ListViewItem)
-            ' Unlike the file loaders, these lines are neither trimmed nor skipped when empty.
             For Each s As String In clipText.Split(vbNewLine)
+                s = s.Trim.Replace(vbCr, "").Replace(vbLf, "")
+                If s.Length = 0 Then Continue For
                 Dim substr() As String = Split(s, "|", 2)
                 Dim lvi As New ListViewItem(substr(0))
                 If substr.Count > 1 AndAlso IsNumeric(substr(1)) Then
@@ -1006,6 +1007,8 @@ Public Class XtraForm1
             ListViewResults.BeginUpdate()
             Dim items As New List(Of System.Windows.Forms.ListViewItem)
             For Each s As String In clipText.Split(vbNewLine)
+                s = s.Trim.Replace(vbCr, "").Replace(vbLf, "")
+                If s.Length = 0 Then Continue For
                 Dim substr() As String = Split(s, "|", 2)
                 Dim lvi As New ListViewItem(substr(0))
                 If substr.Count > 1 AndAlso IsNumeric(substr(1)) Then
