@@ -60,6 +60,9 @@ Module Kit
         Dim channel = ChannelServices.GetChannel("tcp")
         If channel IsNot Nothing Then ChannelServices.UnregisterChannel(channel)
         XtraForm1.mySearchEngines.Clear()
+        XtraForm1.abortThreads = False
+        XtraForm1.abortRun = False
+        XtraForm1.stopClicked = False
         Global.PrileVia.My.MyProject.Forms.XtraForm1 = Nothing
         Dim form = Global.PrileVia.My.MyProject.Forms.XtraForm1
         form.Show()
