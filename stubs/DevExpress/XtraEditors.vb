@@ -152,7 +152,6 @@ Namespace XtraEditors
 
         Public ReadOnly Property Properties As RepositoryItemButtonEdit
 
-        <Browsable(True)>
         Public Overrides Property Text As String
             Get
                 Return box.Text
