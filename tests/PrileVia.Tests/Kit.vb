@@ -144,6 +144,16 @@ Module Kit
         CType(button, IButtonControl).PerformClick()
     End Sub
 
+    ''' <summary>Clicks the button once a run that the test starts next is under way.</summary>
+    Sub ClickSoon(ByVal button As ButtonBase)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   Click(button)
+                               End Sub
+        timer.Start()
+    End Sub
+
     ''' <summary>Clicks the header of the list's column, as a user does.</summary>
     Sub ClickColumn(ByVal list As ListView, ByVal column As Integer)
         If TypeOf list.Parent Is TabPage Then CType(list.Parent.Parent, TabControl).SelectedTab = CType(list.Parent, TabPage)

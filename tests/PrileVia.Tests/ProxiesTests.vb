@@ -90,12 +90,7 @@ Public Class ProxiesTests
         WriteConfig(useProxies:=True)
         WriteFile("proxies.txt", slow.Address)
         Dim form = StartBehindLogin()
-        Dim stopper As New Timer With {.Interval = 200}
-        AddHandler stopper.Tick, Sub()
-                                     stopper.Stop()
-                                     Click(form.SimpleButtonProxiesStop)
-                                 End Sub
-        stopper.Start()
+        ClickSoon(form.SimpleButtonProxiesStop)
 
         Click(form.SimpleButtonReloadProxiesAndTest)
         Threading.Thread.Sleep(1500)

@@ -55,12 +55,7 @@ Public Class ResultsTests
                            Threading.Thread.Sleep(400)
                            Return ""
                        End Function
-        Dim stopper As New Timer With {.Interval = 200}
-        AddHandler stopper.Tick, Sub()
-                                     stopper.Stop()
-                                     Click(form.SimpleButtonResultsStop)
-                                 End Sub
-        stopper.Start()
+        ClickSoon(form.SimpleButtonResultsStop)
         asked = proxy.Asked.Count
         ClickDropDown(form.DropDownButtonResultsCheckPR, "Check Domain PR")
         Assert.Equal(2, proxy.Asked.Count - asked)
