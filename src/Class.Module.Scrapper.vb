@@ -335,6 +335,7 @@ Module ModuleScrapper
                   Dim objStreamReader As New System.IO.StreamReader(objStream)
                   Dim strResponse As String = String.Empty
                   strResponse = objStreamReader.ReadLine()
+                  objStreamReader.Close()
                   If XtraForm1.abortThreads = True Then
                         Exit Sub
                   End If
@@ -353,6 +354,7 @@ Module ModuleScrapper
                               objStreamReader = New System.IO.StreamReader(objStream)
                               strResponse = String.Empty
                               strResponse = objStreamReader.ReadToEnd()
+                              objStreamReader.Close()
                               If strResponse.Contains("resultStats") Then
                                     XtraForm1.myProxies.Add(Proxy & ":" & Port)
                               End If

@@ -64,6 +64,20 @@ Public Class ProxiesTests
     End Sub
 
     <Fact>
+    Sub ReloadAndTestKeepsAWorkingProxyRunAfterRun()
+        ' The answer ends in a line break, so the check's ReadLine leaves the rest of the response unread.
+        Dim proxy As New Site(Function(line) If(line = IpCheck, "127.0.0.1" & vbCrLf, ""))
+        WriteConfig(useProxies:=True)
+        WriteFile("proxies.txt", proxy.Address)
+        Dim form = StartBehindLogin()
+
+        For run = 1 To 3
+            Click(form.SimpleButtonReloadProxiesAndTest)
+            Assert.Equal(proxy.Address & vbCrLf, form.MemoEditProxies.Text)
+        Next
+    End Sub
+
+    <Fact>
     Sub HarvestReadsTheListPagesAndTestsTheProxiesOnThem()
         WriteConfig(useProxies:=True)
         WriteFile("proxies.txt", "")
