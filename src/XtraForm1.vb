@@ -893,6 +893,7 @@ Public Class XtraForm1
         For Each r As ListViewItem In ListViewResults.SelectedItems
             r.Remove()
         Next
+        ObjectSafeText(XtraTabPageResults, "Results (" & ListViewResults.Items.Count & ")")
     End Sub
 
     Private Sub DropDownButtonDeleteResults_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DropDownButtonDeleteResults.Click

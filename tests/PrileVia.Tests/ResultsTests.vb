@@ -112,6 +112,7 @@ Public Class ResultsTests
 
         ClickDropDown(form.DropDownButtonDeleteResults, "Delete Selected URL(s)")
         Assert.Equal({"http://b.com/|"}, Rows(form.ListViewResults))
+        Assert.Equal("Results (1)", form.XtraTabPageResults.Text)
 
         Answer("No")
         ClickDropDown(form.DropDownButtonDeleteResults, "Delete All URL's")
