@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 
 Module ModuleScrapper
       Dim testedProxies As String = ""
-      Dim testedProxiesCounter = 0
+      Dim testedProxiesCounter As Integer = 0
       Dim testedProxiesCounterTotal = 0
       ' The main form's memo, taken on its own thread: a worker that names XtraForm1 gets a new form.
       Dim harvestMemo As Object
@@ -118,7 +118,7 @@ Module ModuleScrapper
                         .Params = "/search?q={query}&num=100&hl=en&safe=off&as_qdr=all&prmd=imvnsb&filter=0"
                         .RegexLink.RegexString = "\<h3\sclass\=""r""\>\<a\shref\=""\/url\?q\=(.*?)\&amp\;"
                         .RegexLink.RegexGroup = 1
-                        .RegexNextPage.RegexString = "href\=""\/search\?q=.{1,550}"".{1,40}>Next<"
+                        .RegexNextPage.RegexString = "href\=""(\/search\?q=.{1,550})"".{1,40}>Next<"
                         .RegexNextPage.RegexGroup = 1
                   End With
                   XtraForm1.mySearchEngines.Add(objSearchEngines.Name, objSearchEngines)
@@ -257,8 +257,11 @@ Module ModuleScrapper
             For Each match As Match In matches
                   sb.Append(match.Value & vbCrLf)
             Next
-            testedProxies &= sb.ToString
-            objectSafeText(harvestMemo, testedProxies)
+            ' Pages come back on several pool threads at once: each appends in turn.
+            SyncLock harvestMemo
+                  testedProxies &= sb.ToString
+                  objectSafeText(harvestMemo, testedProxies)
+            End SyncLock
             Dim sizeBefore As Integer = XtraForm1.statusBarText.ToString.Length
             Dim message = "Harvesting Proxies"
             For i As Integer = 18 To sizeBefore
@@ -365,7 +368,7 @@ Module ModuleScrapper
             Catch ex As Exception
             Finally
                   If Not XtraForm1.abortThreads Then
-                        testedProxiesCounter += 1
+                        Threading.Interlocked.Increment(testedProxiesCounter)
                         XtraForm1.statusBarText = "Testing Proxies " & testedProxiesCounter & "/" & testedProxiesCounterTotal
                   End If
             End Try

@@ -481,6 +481,7 @@ Public Class XtraForm1
 
         ' if file exist delete (so backups dont keep appending)
         If IO.File.Exists(Application.StartupPath & "\backup\backup.txt") Then IO.File.Delete(Application.StartupPath & "\backup\backup.txt")
+        TimerBackupPosition = 0
 
         ' enable backup timer (backup each 10 minutes)
         TimerBackup.Enabled = True
@@ -493,11 +494,11 @@ Public Class XtraForm1
         ' Each non-empty footprint is paired with every keyword line as "footprint+keyword". An
         ' empty keyword line gives the footprint alone. Example: 2 footprints x 3 keywords = 6
         ' queries, and with 2 engines checked that makes 12 work items.
-        For Each fp As String In MemoEditFootprints.Text.Split(vbNewLine)
+        For Each fp As String In MemoEditFootprints.Text.Replace(vbCr, "").Split(vbLf)
             If fp.Length = 0 Then Continue For
             ' This loop variable k hides the field k (used in server calls) for the rest of this
             ' loop.
-            For Each k As String In MemoEditKeywords.Text.Split(vbNewLine)
+            For Each k As String In MemoEditKeywords.Text.Replace(vbCr, "").Split(vbLf)
                 If k.Length = 0 Then
                     combination.Add(HtmlEncode(fp))
                 Else
@@ -688,7 +689,10 @@ Public Class XtraForm1
 
             If stopClicked Then Exit For
 
-            If proxyEnable Then
+            If proxyEnable AndAlso myProxies.Count = 0 Then
+                ' With no proxy in the list there is none to ask through, and the try fails.
+                prValue = -1
+            ElseIf proxyEnable Then
                 Dim sel_proxy As String = Nothing
                 sel_proxy = myProxies(myRandom.Next(0, myProxies.Count))
                 If sel_proxy.StartsWith("http://") = False Then sel_proxy = "http://" & sel_proxy

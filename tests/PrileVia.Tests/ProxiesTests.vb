@@ -96,6 +96,23 @@ Public Class ProxiesTests
     End Sub
 
     <Fact>
+    Sub HarvestKeepsTheProxiesOfPagesThatComeBackTogether()
+        WriteConfig(useProxies:=True)
+        Dim form = StartBehindLogin()
+        Dim page = String.Concat(Enumerable.Range(0, 1000).Select(Function(n) $"10.1.{n \ 256}.{n Mod 256}:80 "))
+        ' Six pages are asked at once (two a host); they are answered together, and so appended on
+        ' several threads at once, three runs over.
+        For run = 1 To 3
+            Dim asked = Internet.Asked.Count + 6
+            Internet.Answer = Function(line)
+                                  Threading.SpinWait.SpinUntil(Function() Internet.Asked.Count >= asked, 5000)
+                                  Return page
+                              End Function
+            Assert.Equal(8 * 1000, ModuleScrapper.ScrapeProxies().Split(Chr(13)).Length - 1)
+        Next
+    End Sub
+
+    <Fact>
     Sub StopEndsATestAtItsNextCheck()
         Dim slow As New Site(Function(line)
                                  Threading.Thread.Sleep(1000)

@@ -50,6 +50,12 @@ Public Class ResultsTests
         Assert.Equal({"http://a.com/page|7", "http://b.com/|NA"}, Rows(form.ListViewResults))
         Assert.Equal(3, proxy.Asked.Where(Function(line) line.EndsWith("q=info:b.com")).Count())
 
+        ' With no proxy in the list, every try fails.
+        XtraForm1.myProxies.Clear()
+        ClickDropDown(form.DropDownButtonResultsCheckPR, "Check URL PR")
+        Assert.Equal({"http://a.com/page|NA", "http://b.com/|NA"}, Rows(form.ListViewResults))
+        XtraForm1.myProxies.Add(proxy.Address)
+
         ' Stop ends the run: a row stops trying after the try in hand.
         proxy.Answer = Function(line)
                            Threading.Thread.Sleep(400)
