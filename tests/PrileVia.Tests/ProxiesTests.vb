@@ -98,7 +98,7 @@ Public Class ProxiesTests
     <Fact>
     Sub HarvestKeepsTheProxiesOfPagesThatComeBackTogether()
         WriteConfig(useProxies:=True)
-        Dim form = StartBehindLogin()
+        StartBehindLogin()
         Dim page = String.Concat(Enumerable.Range(0, 1000).Select(Function(n) $"10.1.{n \ 256}.{n Mod 256}:80 "))
         ' Six pages are asked at once (two a host); they are answered together, and so appended on
         ' several threads at once, three runs over.
