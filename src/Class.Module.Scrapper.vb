@@ -3,7 +3,7 @@ Imports System.Text
 Imports System.Text.RegularExpressions
 
 Module ModuleScrapper
-      Dim testedProxies As String = ""
+      Dim harvestedProxies As String = ""
       Dim testedProxiesCounter As Integer = 0
       Dim testedProxiesCounterTotal = 0
       ' The main form's memo, taken on its own thread: a worker that names XtraForm1 gets a new form.
@@ -18,8 +18,7 @@ Module ModuleScrapper
       Sub SaveSettingsXml()
             Dim settings As New XmlWriterSettings()
             settings.Indent = True
-            Dim writer As XmlWriter = Nothing
-            writer = XmlWriter.Create("config.xml", settings)
+            Dim writer As XmlWriter = XmlWriter.Create("config.xml", settings)
 
             writer.WriteComment("PrileVia Config")
 
@@ -208,13 +207,13 @@ Module ModuleScrapper
             For Each t As ClassSearches.searchEngines In XtraForm1.mySearchEngines.Values
                   Dim item As New ListViewItem(t.Name)
                   item.SubItems.Add(t.Description)
-                  item.Checked = IIf(GetXmlValue("config.xml", "config/search.engines", t.Name) = "True", True, False)
+                  item.Checked = GetXmlValue("config.xml", "config/search.engines", t.Name) = "True"
                   InsertListviewItem(XtraForm1.ListViewSearchEngines, item)
             Next
       End Sub
 
       Function ScrapeProxies() As String
-            testedProxies = ""
+            harvestedProxies = ""
             XtraForm1.SimpleButtonReloadProxiesAndTest.Enabled = False
             XtraForm1.SimpleButtonScrappeProxiesAndTest.Enabled = False
             XtraForm1.SimpleButtonProxiesStop.Enabled = True
@@ -223,7 +222,7 @@ Module ModuleScrapper
             harvestMemo = XtraForm1.MemoEditProxies
             System.Threading.ThreadPool.SetMaxThreads(200, 200)
             System.Threading.ThreadPool.SetMinThreads(200, 200)
-            Dim collection As String() = {
+            Dim proxyListPages As String() = {
                   "http://proxies.my-proxy.com/proxy-list-1.html",
                   "http://proxies.my-proxy.com/proxy-list-2.html",
                   "http://proxies.my-proxy.com/proxy-list-3.html",
@@ -232,13 +231,13 @@ Module ModuleScrapper
                   "http://proksi.hash.es/",
                   "http://proxy.wow.ag/proxyOnlyAnonymous.php?offset=0",
                   "http://www.freeproxy.ch/proxylight.txt"}
-            For i As Integer = 0 To collection.Count - 1
+            For i As Integer = 0 To proxyListPages.Count - 1
                   If XtraForm1.abortThreads = True Then
                         Exit For
                   End If
                   Dim urlIndex As Integer = i
                   Threading.ThreadPool.QueueUserWorkItem(Sub()
-                                                               Dim html = GetPageSource(collection(urlIndex))
+                                                               Dim html = GetPageSource(proxyListPages(urlIndex))
                                                                GetProxiesFromText(html)
                                                          End Sub)
             Next
@@ -247,7 +246,7 @@ Module ModuleScrapper
             XtraForm1.SimpleButtonScrappeProxiesAndTest.Enabled = True
             XtraForm1.SimpleButtonProxiesStop.Enabled = False
             XtraForm1.statusBarText = "Ready"
-            Return testedProxies
+            Return harvestedProxies
       End Function
 
       Sub GetProxiesFromText(ByVal txt As String)
@@ -259,12 +258,12 @@ Module ModuleScrapper
             Next
             ' Pages come back on several pool threads at once: each appends in turn.
             SyncLock harvestMemo
-                  testedProxies &= sb.ToString
-                  objectSafeText(harvestMemo, testedProxies)
+                  harvestedProxies &= sb.ToString
+                  ObjectSafeText(harvestMemo, harvestedProxies)
             End SyncLock
             Dim sizeBefore As Integer = XtraForm1.statusBarText.ToString.Length
             Dim message = "Harvesting Proxies"
-            For i As Integer = 18 To sizeBefore
+            For i As Integer = message.Length To sizeBefore
                   message &= "."
             Next
             XtraForm1.statusBarText = message
@@ -281,7 +280,7 @@ Module ModuleScrapper
             XtraForm1.abortThreads = False
             System.Threading.ThreadPool.SetMaxThreads(100, 100)
             System.Threading.ThreadPool.SetMinThreads(100, 100)
-            Dim arr = proxies.Split(Chr(13))
+            Dim arr = proxies.Split(vbCr)
             Dim googleTest = XtraForm1.CheckEditGoogleTest.Checked
             testedProxiesCounterTotal = arr.Count
             If testedProxiesCounterTotal > 0 Then
@@ -291,7 +290,7 @@ Module ModuleScrapper
                   If XtraForm1.abortThreads = True Then
                         Exit For
                   End If
-                  Dim p = ip.Split(Chr(58))
+                  Dim p = ip.Split(":"c)
                   If p.Count = 2 Then
                         Dim objProxy = New ClassUtils.Proxy()
                         objProxy.IP = p(0)
@@ -321,8 +320,8 @@ Module ModuleScrapper
                   Exit Sub
             End If
             Try
-                  Dim Proxy As String = p.IP.Replace(Chr(10), "").Replace(Chr(13), "")
-                  Dim Port As String = p.Port.Replace(Chr(10), "").Replace(Chr(13), "")
+                  Dim Proxy As String = p.IP.Replace(vbLf, "").Replace(vbCr, "")
+                  Dim Port As String = p.Port.Replace(vbLf, "").Replace(vbCr, "")
                   Dim strWebPageURL As String = "http://ipcheck.example/whatismyip/justip.php"
                   Dim objWebProxy As New System.Net.WebProxy(Proxy, CInt(Port))
                   Dim objHttpWebRequest As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(strWebPageURL)
@@ -336,8 +335,7 @@ Module ModuleScrapper
                   Dim objStream As System.IO.Stream = objHttpWebRequest.GetResponse().GetResponseStream()
                   objStream.ReadTimeout = 1500
                   Dim objStreamReader As New System.IO.StreamReader(objStream)
-                  Dim strResponse As String = String.Empty
-                  strResponse = objStreamReader.ReadLine()
+                  Dim strResponse As String = objStreamReader.ReadLine()
                   objStreamReader.Close()
                   If XtraForm1.abortThreads = True Then
                         Exit Sub
@@ -355,7 +353,6 @@ Module ModuleScrapper
                               End If
                               objStream = objHttpWebRequest.GetResponse().GetResponseStream()
                               objStreamReader = New System.IO.StreamReader(objStream)
-                              strResponse = String.Empty
                               strResponse = objStreamReader.ReadToEnd()
                               objStreamReader.Close()
                               If strResponse.Contains("resultStats") Then
