@@ -19,7 +19,7 @@ Public Class ClassUtils
         Return Chr(r.Next(65, 91)) & Chr(r.Next(65, 91)) & Chr(r.Next(65, 91)) & Chr(r.Next(65, 91)) & Chr(r.Next(65, 91)) & Chr(r.Next(65, 91)) & Chr(r.Next(65, 91)) & Chr(r.Next(65, 91))
     End Function
 
-    Public Shared Function HtmlEncode(ByVal txt As String)
+    Public Shared Function URLEncode(ByVal txt As String)
         txt = txt.Replace(" ", "+")
         txt = txt.Replace("&", "%26")
         Return txt

@@ -109,7 +109,7 @@ Public Class XtraForm1
 
     Sub LoadSettings()
         'Version Number
-        Me.Text = Application.ProductVersion.ToString
+        Me.Text = Application.ProductVersion
 
         'Connect To Server via TCP
         XtraForm1.ServerConnect()
@@ -163,12 +163,12 @@ Public Class XtraForm1
         'Check n Load If File Exist
         If ButtonEditProxiesFile.Text = "" Then Exit Sub
         myProxies = New List(Of String)
-        Dim f0 As String = FileRead(ButtonEditProxiesFile.Text)
-        ObjectSafeText(MemoEditProxies, f0)
+        Dim fileText As String = FileRead(ButtonEditProxiesFile.Text)
+        ObjectSafeText(MemoEditProxies, fileText)
         ' Split with vbNewLine splits only at the carriage return. Every piece after the first
         ' therefore keeps a leading line feed, which the Replace on the next line removes.
-        Dim f01() As String = f0.Split(vbNewLine)
-        For Each p As String In f01
+        Dim lines() As String = fileText.Split(vbNewLine)
+        For Each p As String In lines
             ' Lines of 0 or 1 characters after trimming are not added as proxies.
             p = p.Replace(vbCr, "").Replace(vbLf, "").Trim
             If p.Length > 1 Then myProxies.Add(p)
@@ -185,13 +185,13 @@ Public Class XtraForm1
     Private Sub MemoEditKeywords_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MemoEditKeywords.EditValueChanged
         ' The count is the number of carriage returns plus one. An empty memo shows 1, and a
         ' trailing newline adds one.
-        Dim f As Integer = MemoEditKeywords.Text.Split(vbNewLine).Length
-        XtraTabPageKeywords.Text = "Keywords (" & f & ")"
+        Dim lineCount As Integer = MemoEditKeywords.Text.Split(vbNewLine).Length
+        XtraTabPageKeywords.Text = "Keywords (" & lineCount & ")"
     End Sub
     ' Update Footprints List Size
     Private Sub MemoEditFootprints_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MemoEditFootprints.EditValueChanged
-        Dim f As Integer = MemoEditFootprints.Text.Split(vbNewLine).Length
-        XtraTabPageFootprints.Text = "Footprints (" & f & ")"
+        Dim lineCount As Integer = MemoEditFootprints.Text.Split(vbNewLine).Length
+        XtraTabPageFootprints.Text = "Footprints (" & lineCount & ")"
     End Sub
 
     ' Select Proxies File To Open
@@ -267,9 +267,8 @@ Public Class XtraForm1
         TimerUpdate.Stop()
 
         'If results amount is huge, doing updatelistview may be slow, better to block gui.
-        Dim frmMsgBox As FormMsgBox
         Dim filename As String = "\saved_results\" & Now.Day.ToString & "-" & Now.Month.ToString & "-" & Now.Year.ToString & "_" & Now.Hour.ToString & "-" & Now.Minute.ToString & "-" & Now.Second.ToString & ".txt"
-        frmMsgBox = New FormMsgBox
+        Dim frmMsgBox As New FormMsgBox
         frmMsgBox.Label1.Text = "Hunter detected a system memory issue." & vbCrLf & "Try to free more memory." & vbCrLf & "Results are saved in: " + vbCrLf + filename
         frmMsgBox.Show()
         ' DoEvents lets the message window paint before the long save starts.
@@ -277,8 +276,8 @@ Public Class XtraForm1
 
         'Saving Results
         Dim builder As New System.Text.StringBuilder
-        For rw_i = 0 To ListViewResults.Items.Count - 1
-            builder.Append(SafeListViewItemRead(ListViewResults.Items(rw_i), 0) & vbCrLf)
+        For rowIndex = 0 To ListViewResults.Items.Count - 1
+            builder.Append(SafeListViewItemRead(ListViewResults.Items(rowIndex), 0) & vbCrLf)
         Next
         If Not IO.Directory.Exists(Application.StartupPath & "\saved_results") Then
             IO.Directory.CreateDirectory(Application.StartupPath & "\saved_results")
@@ -337,14 +336,14 @@ Public Class XtraForm1
         statusBarText = "Removing Duplicates"
 
         Dim count As Integer = 0
-        Dim myscrap01 As New List(Of String())
-        Dim myscrap02 As New List(Of ListViewItem)
+        Dim rows As New List(Of String())
+        Dim uniqueItems As New List(Of ListViewItem)
         Dim unique As Boolean = True
 
         'Add Listview Urls And PR To a List Of Arrays
         For Each i As ListViewItem In ListViewResults.Items
             ' Only the URL and PR columns are copied, so a rebuilt row keeps its PR value.
-            myscrap01.Add(New String() {i.SubItems(0).Text, i.SubItems(1).Text})
+            rows.Add(New String() {i.SubItems(0).Text, i.SubItems(1).Text})
         Next
 
         'Compare Urls and Remove Duplicates
@@ -352,13 +351,13 @@ Public Class XtraForm1
             ' Each row is compared from the bottom up with every row above it, so time grows with
             ' the square of the row count. The topmost copy of each URL survives. Example: rows a,
             ' b, a, c keep a, b and c.
-            For cx As Integer = myscrap01.Count - 1 To 0 Step -1
+            For cx As Integer = rows.Count - 1 To 0 Step -1
                 unique = True
-                Dim scrap01 As String = myscrap01(cx)(0)
+                Dim url As String = rows(cx)(0)
                 If stopClicked = True Then Exit For
                 For cy As Integer = cx - 1 To 0 Step -1
                     If stopClicked = True Then Exit For
-                    If scrap01 = myscrap01(cy)(0) Then
+                    If url = rows(cy)(0) Then
                         'Duplicate found - keeps the result on top
                         count += 1
                         statusBarText = "Removing Duplicates: " & count & " Found"
@@ -367,12 +366,12 @@ Public Class XtraForm1
                     End If
                 Next
                 If unique Then
-                    myscrap02.Add(New ListViewItem(myscrap01(cx).ToArray))
+                    uniqueItems.Add(New ListViewItem(rows(cx).ToArray))
                 End If
             Next
             'Refresh Listview
             .Items.Clear()
-            .Items.AddRange(myscrap02.ToArray)
+            .Items.AddRange(uniqueItems.ToArray)
 
             'Update Results Tab
             ObjectSafeText(XtraTabPageResults, "Results (" & .Items.Count & ")")
@@ -392,31 +391,30 @@ Public Class XtraForm1
         statusBarText = "Removing Duplicates"
 
         Dim count As Integer = 0
-        Dim myscrap01 As New List(Of String())
-        Dim myscrap02 As New List(Of ListViewItem)
+        Dim rows As New List(Of String())
+        Dim uniqueItems As New List(Of ListViewItem)
         Dim unique As Boolean = True
 
-        Dim scrap01 As String = Nothing
         'Add Listview Urls And PR To a List Of Arrays
         For Each i As ListViewItem In ListViewResults.Items
-            scrap01 = i.SubItems(0).Text
+            Dim url As String = i.SubItems(0).Text
             ' Each entry holds host, URL and PR. Only URL and PR are put back into the rebuilt
             ' row.
-            myscrap01.Add(New String() {GetHostFromURL(scrap01), scrap01, i.SubItems(1).Text})
+            rows.Add(New String() {GetHostFromURL(url), url, i.SubItems(1).Text})
         Next
 
         'Compare Domains and Remove Duplicates
         With ListViewResults
-            For cx As Integer = myscrap01.Count - 1 To 0 Step -1
+            For cx As Integer = rows.Count - 1 To 0 Step -1
                 unique = True
-                Dim scrap02 As String = myscrap01(cx)(0)
-                ' A row whose host comes back empty never reaches myscrap02, so it is removed from
+                Dim host As String = rows(cx)(0)
+                ' A row whose host comes back empty never reaches uniqueItems, so it is removed from
                 ' the list.
-                If scrap02 = "" Then Continue For
+                If host = "" Then Continue For
                 If stopClicked = True Then Exit For
                 For cy As Integer = cx - 1 To 0 Step -1
                     If stopClicked = True Then Exit For
-                    If scrap02 = myscrap01(cy)(0) Then
+                    If host = rows(cy)(0) Then
                         'Duplicate found - keeps the result on top
                         count += 1
                         statusBarText = "Removing Duplicates: " & count & " Found"
@@ -425,12 +423,12 @@ Public Class XtraForm1
                     End If
                 Next
                 If unique Then
-                    myscrap02.Add(New ListViewItem(New String() {myscrap01(cx)(1), myscrap01(cx)(2)}))
+                    uniqueItems.Add(New ListViewItem(New String() {rows(cx)(1), rows(cx)(2)}))
                 End If
             Next
             'Refresh Listview
             .Items.Clear()
-            .Items.AddRange(myscrap02.ToArray)
+            .Items.AddRange(uniqueItems.ToArray)
             'Update Results Tab
             ObjectSafeText(XtraTabPageResults, "Results (" & .Items.Count & ")")
         End With
@@ -496,13 +494,11 @@ Public Class XtraForm1
         ' queries, and with 2 engines checked that makes 12 work items.
         For Each fp As String In MemoEditFootprints.Text.Replace(vbCr, "").Split(vbLf)
             If fp.Length = 0 Then Continue For
-            ' This loop variable k hides the field k (used in server calls) for the rest of this
-            ' loop.
-            For Each k As String In MemoEditKeywords.Text.Replace(vbCr, "").Split(vbLf)
-                If k.Length = 0 Then
-                    combination.Add(HtmlEncode(fp))
+            For Each keyword As String In MemoEditKeywords.Text.Replace(vbCr, "").Split(vbLf)
+                If keyword.Length = 0 Then
+                    combination.Add(URLEncode(fp))
                 Else
-                    combination.Add(HtmlEncode(fp & "+" & k))
+                    combination.Add(URLEncode(fp & "+" & keyword))
                 End If
             Next
         Next
@@ -513,13 +509,11 @@ Public Class XtraForm1
             If abortRun Then Exit For
             For Each lvi As ListViewItem In ListViewSearchEngines.CheckedItems
                 If abortRun Then Exit For
-                Dim selectedseName As String = lvi.SubItems(0).Text
-                Dim se As ClassSearches.searchEngines = New ClassSearches.searchEngines
-                se = mySearchEngines(selectedseName)
-                Dim query As String
+                Dim engineName As String = lvi.SubItems(0).Text
+                Dim se As ClassSearches.searchEngines = mySearchEngines(engineName)
                 ' The {query} placeholder in the engine's Params is replaced with the encoded
                 ' footprint and keyword text.
-                query = se.Params.Replace("{query}", q)
+                Dim query As String = se.Params.Replace("{query}", q)
                 Dim t As ClassSearches.QuerySearchEngine = New ClassSearches.QuerySearchEngine
                 t.Query = query
                 t.SE = se
@@ -572,7 +566,7 @@ Public Class XtraForm1
 
             Dim page As String
             Dim nextPage As String
-            Dim r1 As Text.RegularExpressions.Regex = New Text.RegularExpressions.Regex(qse.SE.RegexNextPage.RegexString)
+            Dim nextPageRegex As New Regex(qse.SE.RegexNextPage.RegexString)
             Dim url As String = qse.SE.Host & qse.Query
             Dim pagination As Integer = 1
             Dim countNoMoreResults As Integer = 0
@@ -597,10 +591,10 @@ Public Class XtraForm1
 
                 InsertListviewRun(proxy, qse.SE.Name, qse.FootprintKeywords, pagination.ToString & If(countNoMoreResults > 0, " [Retry]", ""), linksFound)
 
-                Dim r = r1.Match(page)
+                Dim nextPageMatch = nextPageRegex.Match(page)
                 ' When the match fails, this group value is empty and is not used.
-                nextPage = r.Groups(qse.SE.RegexNextPage.RegexGroup).Value
-                If r.Success Then
+                nextPage = nextPageMatch.Groups(qse.SE.RegexNextPage.RegexGroup).Value
+                If nextPageMatch.Success Then
                     For i = 1 To 14
                         Threading.Thread.Sleep(500)
                         Application.DoEvents()
@@ -630,18 +624,15 @@ Public Class XtraForm1
         If Not abortRun Then statusBarText = "Queries " & queriesCompleted & "/" & queriesToRun.Count
     End Sub
 
-    ' added linksFound as output
     Function GetLinks(ByVal source As String, ByVal linkRegex As String, ByVal group As Integer) As Integer
-        Dim r2 As Text.RegularExpressions.Regex = New Text.RegularExpressions.Regex(linkRegex)
-        Dim matchs As MatchCollection = r2.Matches(source)
-        Dim builder As New System.Text.StringBuilder
+        Dim matches As MatchCollection = Regex.Matches(source, linkRegex)
         Dim link As String
-        For Each m As Match In matchs
+        For Each m As Match In matches
             link = URLDecode(m.Groups(group).Value)
             If Not link.StartsWith("http") Then link = "http://" & link
             InsertListviewResults(link)
         Next
-        Return matchs.Count
+        Return matches.Count
     End Function
 
     Sub InsertListviewResults(ByVal item As String)
@@ -655,12 +646,12 @@ Public Class XtraForm1
     ''' <summary>
     ''' Values go in the order of ListViewRun's columns: proxy, engine, query, page, links.
     ''' </summary>
-    Sub InsertListviewRun(ByVal item0 As String, ByVal item1 As String, ByVal item2 As String, ByVal item3 As String, ByVal item4 As String)
-        Dim lvi As ListViewItem = New ListViewItem(item0)
-        lvi.SubItems.Add(item1)
-        lvi.SubItems.Add(item2) ' footprint + keywords
-        lvi.SubItems.Add(item3) ' pagination
-        lvi.SubItems.Add(item4) ' links found
+    Sub InsertListviewRun(ByVal proxy As String, ByVal engine As String, ByVal query As String, ByVal page As String, ByVal links As String)
+        Dim lvi As ListViewItem = New ListViewItem(proxy)
+        lvi.SubItems.Add(engine)
+        lvi.SubItems.Add(query) ' footprint + keywords
+        lvi.SubItems.Add(page) ' pagination
+        lvi.SubItems.Add(links) ' links found
         InsertListviewItem(ListViewRun, lvi)
     End Sub
 
@@ -693,10 +684,9 @@ Public Class XtraForm1
                 ' With no proxy in the list there is none to ask through, and the try fails.
                 prValue = -1
             ElseIf proxyEnable Then
-                Dim sel_proxy As String = Nothing
-                sel_proxy = myProxies(myRandom.Next(0, myProxies.Count))
-                If sel_proxy.StartsWith("http://") = False Then sel_proxy = "http://" & sel_proxy
-                prValue = GooglePR.GetPR.MyPR(url, sel_proxy)
+                Dim proxy As String = myProxies(myRandom.Next(0, myProxies.Count))
+                If proxy.StartsWith("http://") = False Then proxy = "http://" & proxy
+                prValue = GooglePR.GetPR.MyPR(url, proxy)
             Else
                 prValue = GooglePR.GetPR.MyPR(url)
             End If
@@ -916,7 +906,6 @@ Public Class XtraForm1
     Private Sub BarButtonItemCopyResultsClipNoPR_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemCopyResultsClipNoPR.ItemClick
         Dim builder As New System.Text.StringBuilder
         For Each i As ListViewItem In ListViewResults.Items
-            Dim pr As String = i.SubItems(1).Text
             builder.Append(i.SubItems(0).Text & vbCrLf)
         Next
         Clipboard.SetDataObject(builder.ToString, True)
@@ -1042,8 +1031,8 @@ Public Class XtraForm1
         ' Only rows added since the last tick are appended. Example: position 40 with 55 rows
         ' writes rows 40 to 54 and sets position to 55. If fewer rows exist than the position,
         ' nothing is written and the position drops to the row count.
-        For rw_i = TimerBackupPosition To range
-            builder.Append(SafeListViewItemRead(ListViewResults.Items(rw_i), 0) & vbCrLf)
+        For rowIndex = TimerBackupPosition To range
+            builder.Append(SafeListViewItemRead(ListViewResults.Items(rowIndex), 0) & vbCrLf)
         Next
         TimerBackupPosition = range + 1
 

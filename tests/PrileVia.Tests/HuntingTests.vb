@@ -16,7 +16,7 @@ Public Class HuntingTests
     ''' <summary>Queues the worker for the query on Bing as Start Hunting does.</summary>
     Private Shared Function Hunt(ByVal form As XtraForm1) As Integer
         Dim se = XtraForm1.mySearchEngines("Bing")
-        Dim q = ClassUtils.HtmlEncode("inurl:blog" & "+" & "cats")
+        Dim q = ClassUtils.URLEncode("inurl:blog" & "+" & "cats")
         Dim query As New ClassSearches.QuerySearchEngine With {.Query = se.Params.Replace("{query}", q), .SE = se, .FootprintKeywords = q}
         XtraForm1.abortRun = False
         XtraForm1.useProxies = form.CheckEditUseProxies.Checked
