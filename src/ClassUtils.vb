@@ -170,8 +170,7 @@ Public Class ClassUtils
 
     Public Shared Function GetFreeMemory() As Integer
         Dim computerInfo As New Microsoft.VisualBasic.Devices.ComputerInfo
-        Dim availableMemory As Double
-        availableMemory = computerInfo.AvailablePhysicalMemory
+        Dim availableMemory As Double = computerInfo.AvailablePhysicalMemory
         Return (availableMemory / 1024) / 1024
     End Function
 

@@ -196,10 +196,10 @@ Public Class XtraForm1
 
     ' Select Proxies File To Open
     Private Sub ButtonEditProxiesFile_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ButtonEditProxiesFile.ButtonClick
-        Dim f As Object = MyOpenFileDialog()
-        If IsNothing(f) Then Exit Sub
-        ButtonEditProxiesFile.Text = f
-        MemoEditProxies.Text = FileRead(f)
+        Dim fileName As Object = MyOpenFileDialog()
+        If IsNothing(fileName) Then Exit Sub
+        ButtonEditProxiesFile.Text = fileName
+        MemoEditProxies.Text = FileRead(fileName)
     End Sub
 
     ''' <summary>
@@ -308,22 +308,22 @@ Public Class XtraForm1
         ' Keywords are added to the existing memo, while footprints are cleared first. The path
         ' box shows the last file chosen, and file contents are joined with no separator between
         ' them.
-        Dim f As Object = MyOpenFileDialog(True)
-        If IsNothing(f) Then Exit Sub
-        For Each i As String In f
-            ButtonEditKeywordsFile.Text = i
-            MemoEditKeywords.Text += FileRead(i)
+        Dim files As Object = MyOpenFileDialog(True)
+        If IsNothing(files) Then Exit Sub
+        For Each file As String In files
+            ButtonEditKeywordsFile.Text = file
+            MemoEditKeywords.Text += FileRead(file)
         Next
 
     End Sub
     ' Select Footprints File To Open
     Private Sub ButtonEditFootprintsFile_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ButtonEditFootprintsFile.ButtonClick
-        Dim f As Object = MyOpenFileDialog(True)
-        If IsNothing(f) Then Exit Sub
+        Dim files As Object = MyOpenFileDialog(True)
+        If IsNothing(files) Then Exit Sub
         MemoEditFootprints.Text = ""
-        For Each i As String In f
-            ButtonEditFootprintsFile.Text = i
-            MemoEditFootprints.Text += FileRead(i)
+        For Each file As String In files
+            ButtonEditFootprintsFile.Text = file
+            MemoEditFootprints.Text += FileRead(file)
         Next
     End Sub
 
@@ -924,11 +924,11 @@ Public Class XtraForm1
             ListViewResults.Items.Clear()
             Dim items As New List(Of System.Windows.Forms.ListViewItem)
             For Each file As String In files
-                Dim c As String() = FileRead(file).Split(vbNewLine)
-                For Each [cstr] As String In c
-                    [cstr] = [cstr].Trim.Replace(vbCr, "").Replace(vbLf, "")
-                    If [cstr].Length = 0 Then Continue For
-                    Dim substr() As String = Split([cstr], "|", 2)
+                Dim lines As String() = FileRead(file).Split(vbNewLine)
+                For Each line As String In lines
+                    line = line.Trim.Replace(vbCr, "").Replace(vbLf, "")
+                    If line.Length = 0 Then Continue For
+                    Dim substr() As String = Split(line, "|", 2)
                     Dim lvi As New ListViewItem(substr(0))
                     If substr.Count > 1 AndAlso IsNumeric(substr(1)) Then
                         lvi.SubItems.Add(substr(1))
@@ -951,11 +951,11 @@ Public Class XtraForm1
             ListViewResults.BeginUpdate()
             Dim items As New List(Of System.Windows.Forms.ListViewItem)
             For Each file As String In files
-                Dim c As String() = FileRead(file).Split(vbNewLine)
-                For Each [cstr] As String In c
-                    [cstr] = [cstr].Trim.Replace(vbCr, "").Replace(vbLf, "")
-                    If [cstr].Length = 0 Then Continue For
-                    Dim substr() As String = Split([cstr], "|", 2)
+                Dim lines As String() = FileRead(file).Split(vbNewLine)
+                For Each line As String In lines
+                    line = line.Trim.Replace(vbCr, "").Replace(vbLf, "")
+                    If line.Length = 0 Then Continue For
+                    Dim substr() As String = Split(line, "|", 2)
                     Dim lvi As New ListViewItem(substr(0))
                     If substr.Count > 1 AndAlso IsNumeric(substr(1)) Then
                         lvi.SubItems.Add(substr(1))
