@@ -204,13 +204,13 @@ Public Class ClassUtils
         Dim web As Net.HttpWebRequest = Net.WebRequest.Create(pageUrl)
         web.UserAgent = "Mozilla/5.0 (Windows; U; Windows NT 6.1; en-US; rv:1.9.2.3) Gecko/20100401 Firefox/3.6.3 ( .NET CLR 3.5.30729; .NET4.0E)"
         web.Timeout = 5000
-        If myProxy <> "" Then
-            Dim webproxy As New System.Net.WebProxy
-            Dim ProxyUri As New System.Uri(If(myProxy.StartsWith("http://"), myProxy, "http://" & myProxy))
-            webproxy.Address = ProxyUri
-            web.Proxy = webproxy
-        End If
         Try
+            If myProxy <> "" Then
+                Dim webproxy As New System.Net.WebProxy
+                Dim ProxyUri As New System.Uri(If(myProxy.StartsWith("http://"), myProxy, "http://" & myProxy))
+                webproxy.Address = ProxyUri
+                web.Proxy = webproxy
+            End If
             res = web.GetResponse
             Using sr As New StreamReader(res.GetResponseStream)
                 source = sr.ReadToEnd

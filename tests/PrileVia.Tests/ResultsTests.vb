@@ -54,7 +54,12 @@ Public Class ResultsTests
         XtraForm1.myProxies.Clear()
         ClickDropDown(form.DropDownButtonResultsCheckPR, "Check URL PR")
         Assert.Equal({"http://a.com/page|NA", "http://b.com/|NA"}, Rows(form.ListViewResults))
-        XtraForm1.myProxies.Add(proxy.Address)
+
+        ' A line that is no proxy fails its tries like any other failure.
+        XtraForm1.myProxies.Add("not a proxy")
+        ClickDropDown(form.DropDownButtonResultsCheckPR, "Check URL PR")
+        Assert.Equal({"http://a.com/page|NA", "http://b.com/|NA"}, Rows(form.ListViewResults))
+        XtraForm1.myProxies(0) = proxy.Address
 
         ' Stop ends the run: a row stops trying after the try in hand.
         proxy.Answer = Function(line)
